@@ -2,9 +2,7 @@ Public Class DatasetTests
 
     <Fact>
     Sub QueryFillsGridInEmpnoOrderAndEnablesUpdate()
-        ResetEmp()
-        Dim main As frmDatasetODP = LogOn()
-        main.cmdQuery.PerformClick()
+        Dim main As frmDatasetODP = Queried()
         Dim emp As DataTable = Grid(main)
         Assert.Equal("EMPNO,ENAME,JOB,MGR,HIREDATE,SAL,COMM,DEPTNO", String.Join(",", emp.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName)))
         Assert.Equal({7369D, 7499D, 7900D}, emp.Rows.Cast(Of DataRow)().Select(Function(r) CDec(r("EMPNO"))))
@@ -15,9 +13,7 @@ Public Class DatasetTests
 
     <Fact>
     Sub QueryWithoutOpenConnectionShowsErrorAndDisablesUpdate()
-        ResetEmp()
-        Dim main As frmDatasetODP = LogOn()
-        main.cmdQuery.PerformClick()
+        Dim main As frmDatasetODP = Queried()
         p_odpConn = New OracleConnection()
         Dim caption As Func(Of String) = CloseMessageBox()
         main.cmdQuery.PerformClick()
@@ -28,9 +24,7 @@ Public Class DatasetTests
 
     <Fact>
     Sub UpdateWritesNewEditedAndDeletedRows()
-        ResetEmp()
-        Dim main As frmDatasetODP = LogOn()
-        main.cmdQuery.PerformClick()
+        Dim main As frmDatasetODP = Queried()
         Dim emp As DataTable = Grid(main)
         ' SMITH has no commission, so the edit rests on the IS NULL half of the checks.
         emp.Rows(0)("EMPNO") = 7370
@@ -47,9 +41,7 @@ Public Class DatasetTests
 
     <Fact>
     Sub UpdateOfRowChangedSinceQueryRaisesConcurrencyErrorAndKeepsChange()
-        ResetEmp()
-        Dim main As frmDatasetODP = LogOn()
-        main.cmdQuery.PerformClick()
+        Dim main As frmDatasetODP = Queried()
         Sql("UPDATE EMP SET SAL = 1700 WHERE EMPNO = @p0", 7499)
         Dim allen As DataRow = Grid(main).Rows(1)
         allen("JOB") = "MANAGER"

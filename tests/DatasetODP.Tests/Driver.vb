@@ -67,6 +67,16 @@ Module Driver
         Return main
     End Function
 
+    ''' <summary>
+    ''' Logs on over EMP's three test rows and presses Query.
+    ''' </summary>
+    Function Queried() As frmDatasetODP
+        ResetEmp()
+        Dim main As frmDatasetODP = LogOn()
+        main.cmdQuery.PerformClick()
+        Return main
+    End Function
+
     Function Grid(ByVal main As frmDatasetODP) As DataTable
         Return CType(main.dgrdDataset.DataSource, DataTable)
     End Function
